@@ -29,6 +29,7 @@ Public Class MRD_MrdDosPrint
             Response.Write(result)
         Catch ex As Exception
             Call _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " + ex.Message + " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Response.StatusCode = 500
         End Try
     End Sub
 End Class

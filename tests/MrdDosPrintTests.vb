@@ -6,7 +6,7 @@ Imports Xunit
 Public Class Site
     Implements IDisposable
     Public Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "../../../.."))
-    Private ReadOnly _http As New HttpClient With {.BaseAddress = New Uri("http://127.0.0.1:8080/MRD/")}
+    Public ReadOnly Http As New HttpClient With {.BaseAddress = New Uri("http://127.0.0.1:8080/MRD/")}
     Private ReadOnly _start As Process = Process.Start(Path.Combine(Root, "start.sh"))
 
     Public Sub New()
@@ -21,7 +21,7 @@ Public Class Site
     End Sub
 
     Public Function GetPage(ByVal query As String) As Byte()
-        Return _http.GetByteArrayAsync("MrdDosPrint.aspx?" & query).Result
+        Return Http.GetByteArrayAsync("MrdDosPrint.aspx?" & query).Result
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -54,7 +54,9 @@ Public Class MrdDosPrintTests
     Public Sub MissingFileIsLoggedAndWritesNothing()
         Dim log = Path.Combine(_data, "ErrorLog.txt")
         Dim before = If(File.Exists(log), File.ReadAllText(log).Length, 0)
-        Assert.Empty(_site.GetPage("menu=CONSULT&DpcSlno=9999"))
+        Dim page = _site.Http.GetAsync("MrdDosPrint.aspx?menu=CONSULT&DpcSlno=9999").Result
+        Assert.Equal(Net.HttpStatusCode.InternalServerError, page.StatusCode)
+        Assert.Empty(page.Content.ReadAsByteArrayAsync().Result)
         Assert.Contains("/MRD/MrdDosPrint.aspx?menu=CONSULT&DpcSlno=9999", File.ReadAllText(log).Substring(before))
     End Sub
 End Class
