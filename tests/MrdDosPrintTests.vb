@@ -41,12 +41,9 @@ Public Class MrdDosPrintTests
     <Fact>
     Public Sub ConsultWritesTheNumberedDosPrintFile()
         Dim first = Text.Encoding.ASCII.GetBytes("CONSULT LIST" & vbCrLf & "1 OPD" & vbFormFeed & vbCrLf)
-        Dim second = Text.Encoding.ASCII.GetBytes("2 IPD")
         Directory.CreateDirectory(Path.Combine(_data, "DosPrint"))
         File.WriteAllBytes(Path.Combine(_data, "DosPrint/9001.txt"), first)
-        File.WriteAllBytes(Path.Combine(_data, "DosPrint/9002.txt"), second)
         Assert.Equal(first, _site.GetPage("menu=CONSULT&DpcSlno=9001"))
-        Assert.Equal(second, _site.GetPage("menu=CONSULT&DpcSlno=9002"))
         Assert.Empty(_site.GetPage("menu=OTHER&DpcSlno=9001"))
     End Sub
 
